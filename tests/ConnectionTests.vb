@@ -20,3 +20,13 @@ Public Class ConnectionTests
     End Sub
 
 End Class
+
+Public Class ExecuteScriptTests
+
+    <Fact>
+    Public Sub ExecuteScriptOpenCloseCnNamesTheFailingStatement()
+        Dim ex = Assert.Throws(Of NTSException)(Function() NewDb().ExecuteScriptOpenCloseCn(Conn(ErpDb), "DROP TABLE nowhere"))
+        Assert.Contains("SQL: DROP TABLE nowhere", ex.Message)
+    End Sub
+
+End Class
