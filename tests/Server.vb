@@ -47,6 +47,14 @@ Public Module Server
         Next
     End Sub
 
+    ' A MariaDB login that may read everything and create nothing.
+    Public Function NewReader() As String
+        Dim user As String = "reader" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        MariaDb("CREATE USER @user IDENTIFIED BY @password", "@user", user, "@password", "Reader.1")
+        MariaDb("GRANT SELECT ON *.* TO @user", "@user", user)
+        Return user
+    End Function
+
     ' A SELECT through the SQL Server stand-in.
     Public Function Query(ByVal database As String, ByVal sql As String) As DataTable
         Dim dt As New DataTable

@@ -9,10 +9,7 @@ Public Class ServerTests
     <Fact>
     Public Sub CheckPermessiFollowsTheCreatePrivilege()
         Assert.True(NewDb().CheckPermessiSqlServerUser(Conn("master")))
-        Dim user As String = "reader" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        MariaDb("CREATE USER @user IDENTIFIED BY @password", "@user", user, "@password", "Reader.1")
-        MariaDb("GRANT SELECT ON *.* TO @user", "@user", user)
-        Assert.False(NewDb().CheckPermessiSqlServerUser(Conn("master", "Reader.1", user)))
+        Assert.False(NewDb().CheckPermessiSqlServerUser(Conn("master", "Reader.1", NewReader())))
     End Sub
 
     <Fact>
@@ -44,6 +41,8 @@ Public Class ServerTests
         Assert.True(db.CreaLinkedServer(Conn("master"), server, ErpDb, "reader", "Reader.1"))
         Assert.Equal(1L, CLng(MariaDb("SELECT COUNT(*) FROM mysql.servers WHERE Server_name = @name", "@name", server)))
         Assert.Equal("reader", CStr(MariaDb("SELECT Username FROM mysql.servers WHERE Server_name = @name", "@name", server)))
+        Dim ex = Assert.Throws(Of NTSException)(Function() db.CreaLinkedServer(Conn("master", "Reader.1", NewReader()), server & "x", ErpDb, "reader", "Reader.1"))
+        Assert.Contains("SQL: EXEC sp_addlinkedserver", ex.Message)
     End Sub
 
 End Class
