@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports MySqlConnector
-
 ' The settings that stubs/sqlserver exports, with the same defaults, the objects that the ERP's
 ' code hands to CLDECCRDB, and what the tests read back.
 Public Module Server

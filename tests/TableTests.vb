@@ -1,5 +1,3 @@
-Imports MySqlConnector
-
 Public Class TableTests
 
     Private Shared ReadOnly Scripts As String()() = {
