@@ -135,7 +135,7 @@ Public Class Tds
                 [Byte](17) : [Byte](If(d < 0, 0, 1)) : Bytes(magnitude)
             Case Else
                 If v Is Nothing Then w.Write(ULong.MaxValue) : Return
-                Dim data As Byte() = If(TypeOf v Is Byte(), CType(v, Byte()), Encoding.Unicode.GetBytes(If(TypeOf v Is DateTime, CDate(v).ToString("yyyy-MM-dd HH:mm:ss"), v.ToString)))
+                Dim data As Byte() = If(TypeOf v Is Byte(), CType(v, Byte()), Encoding.Unicode.GetBytes(v.ToString))
                 w.Write(CULng(data.Length))
                 If data.Length > 0 Then w.Write(data.Length) : w.Write(data)
                 w.Write(0)
