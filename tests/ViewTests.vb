@@ -4,8 +4,8 @@ Public Class TransitFixture
 
     Public Sub New()
         CreateViews(Name)
-        For Each script As String In {CLDECCRDB.ANAGRAX_SCRIPT, CLDECCRDB.CONFX_SCRIPT, CLDECCRDB.DESTDIVX_SCRIPT, CLDECCRDB.MOVORDX_SCRIPT, CLDECCRDB.RELEASEX_SCRIPT, CLDECCRDB.TESTORDX_SCRIPT}
-            NewDb().ExecuteScriptOpenCloseCn(Conn(Name), script)
+        For Each table As String() In TableTests.Scripts
+            NewDb().ExecuteScriptOpenCloseCn(Conn(Name), table(1))
         Next
     End Sub
 End Class
