@@ -425,7 +425,7 @@ Partial Public Class CLDECCRDB
             Return True
             '
         Catch ex As Exception
-            Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError))
+            Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))
 
         End Try
 

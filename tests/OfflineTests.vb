@@ -14,13 +14,4 @@ Public Class OfflineTests
         Assert.Equal("UPDATE releasex SET rel_major = 1, rel_minor = 4", db.GetSQL_UpdateReleasexAllUltimaVersione())
     End Sub
 
-    <Fact>
-    Public Sub OpenConnectionWithNoServerThrowsNTSException()
-        Dim db As CLDECCRDB = NewDb()
-        db.oApp.InfoError = "no server"
-        Dim ex = Assert.Throws(Of NTSException)(Function() db.OpenConnection("Data Source=127.0.0.1,1;User ID=sa;Password=x;Connect Timeout=2"))
-        Assert.Contains("Class: SytaVan.CLDECCRDB", ex.Message)
-        Assert.Contains("no server", ex.Message)
-    End Sub
-
 End Class

@@ -41,8 +41,8 @@ Public Class ServerTests
         Assert.True(db.CreaLinkedServer(Conn("master"), server, ErpDb, "reader", "Reader.1"))
         Assert.Equal(1L, CLng(MariaDb("SELECT COUNT(*) FROM mysql.servers WHERE Server_name = @name", "@name", server)))
         Assert.Equal("reader", CStr(MariaDb("SELECT Username FROM mysql.servers WHERE Server_name = @name", "@name", server)))
-        Dim ex = Assert.Throws(Of NTSException)(Function() db.CreaLinkedServer(Conn("master", "Reader.1", NewReader()), server & "x", ErpDb, "reader", "Reader.1"))
-        Assert.Contains("SQL: EXEC sp_addlinkedserver", ex.Message)
+        Assert.Throws(Of NTSException)(Function() db.CreaLinkedServer(Conn("master", "Reader.1", NewReader()), server & "x", ErpDb, "reader", "Reader.1"))
+        Assert.Equal(0L, CLng(MariaDb("SELECT COUNT(*) FROM mysql.servers WHERE Server_name = @name", "@name", server & "x")))
     End Sub
 
 End Class
