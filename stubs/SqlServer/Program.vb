@@ -48,7 +48,7 @@ Public Class Session
                     Case &H12 : Send(PreloginReply())
                     Case &H10 : If Not Login(payload) Then Exit Do
                     Case &H1
-                        If (status And &H18) <> 0 Then Call New MySqlCommand("USE `" & loginDb.Replace("`", "``") & "`", maria).ExecuteNonQuery()
+                        If (status And &H18) <> 0 Then Call New MySqlCommand("USE " & Tsql.Quote(loginDb), maria).ExecuteNonQuery()
                         Batch(payload)
                     Case &H6
                         Dim w As New Tds

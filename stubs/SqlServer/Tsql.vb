@@ -241,7 +241,7 @@ Public Class Tsql
         Return Regex.Replace(sql, Lit, Function(x) "'" & literals(CInt(x.Groups(1).Value)).Replace("\", "\\").Replace("'", "''") & "'")
     End Function
 
-    Private Shared Function Quote(ByVal identifier As String) As String
+    Public Shared Function Quote(ByVal identifier As String) As String
         Return "`" & identifier.Replace("`", "``") & "`"
     End Function
 
