@@ -41,6 +41,11 @@ Public Class ReleaseTests
         Return name
     End Function
 
+    ' Each column as name, type and key, in order.
+    Private Shared Function Columns(ByVal database As String, ByVal table As String) As String
+        Return CStr(MariaDb("SELECT GROUP_CONCAT(COLUMN_NAME, COLUMN_TYPE, COLUMN_KEY ORDER BY ORDINAL_POSITION) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = @db AND TABLE_NAME = @table", "@db", database, "@table", table))
+    End Function
+
     <Fact>
     Public Sub AggiornaBringsAnOlderDatabaseTo14()
         Dim db As CLDECCRDB = NewDb()
@@ -50,10 +55,9 @@ Public Class ReleaseTests
             CLDECCRDB.VERS_1_2_DROP_CONSTRAINT, CLDECCRDB.VERS_1_3_RECREATE_RELEASEX, CLDECCRDB.VERS_1_4_ANAGRAX_AUMENTA_LUNGHEZZA_PORTO,
             db.GetSQL_InsertDefaultsIntoReleasex(), db.GetSQL_UpdateReleasexAllUltimaVersione()}))
         Assert.Equal({"1", "4", "-1", ""}, db.GetVersioneDBTransito(Conn(name)).Rows(0).ItemArray.Select(Function(v) v.ToString))
-        Dim columns = Function(table As String) CStr(MariaDb("SELECT GROUP_CONCAT(COLUMN_NAME, COLUMN_TYPE, COLUMN_KEY) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = @db AND TABLE_NAME = @table", "@db", name, "@table", table))
-        Assert.Contains("td_annotcosmallint(6),td_codstagsmallint(6)", columns("testordx"))
-        Assert.Contains("mo_rigaxint(11)PRI", columns("movordx"))
-        Assert.Contains("an_portovarchar(3)", columns("anagrax"))
+        Assert.Contains("td_annotcosmallint(6),td_codstagsmallint(6)", Columns(name, "testordx"))
+        Assert.Contains("mo_rigaxint(11)PRI", Columns(name, "movordx"))
+        Assert.Contains("an_portovarchar(3)", Columns(name, "anagrax"))
         Assert.Equal(0L, CLng(MariaDb("SELECT COUNT(*) FROM information_schema.CHECK_CONSTRAINTS WHERE CONSTRAINT_SCHEMA = @db", "@db", name)))
     End Sub
 
@@ -65,7 +69,7 @@ Public Class ReleaseTests
             CLDECCRDB.VERS_1_0_RELEASEX_CREATE_TABLE_SCRIPT, CLDECCRDB.VERS_1_2_DROP_CONSTRAINT.Replace("CK_destdivx", "CK_missing"), CLDECCRDB.VERS_1_4_ANAGRAX_AUMENTA_LUNGHEZZA_PORTO}))
         Assert.Contains("CK_missing", ex.Message)
         Assert.True(db.IsRELEASEXExists(Conn(name)))
-        Assert.Contains("an_portovarchar(2)", CStr(MariaDb("SELECT GROUP_CONCAT(COLUMN_NAME, COLUMN_TYPE) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = @db AND TABLE_NAME = 'anagrax'", "@db", name)))
+        Assert.Contains("an_portovarchar(2)", Columns(name, "anagrax"))
     End Sub
 
 End Class
