@@ -418,6 +418,7 @@ Partial Public Class CLDECCRDB
                 '
                 strSQL = " EXEC sp_addlinkedsrvlogin " & CStrSQL(strBusServerName) & ", 'false', NULL, " & CStrSQL(strBusServerLogin) & ", " & CStrSQL(strBusServerPassword)
 
+                cmd.Dispose()
                 cmd = New SqlCommand(strSQL, cn)
                 cmd.ExecuteNonQuery()
             End If
@@ -427,6 +428,10 @@ Partial Public Class CLDECCRDB
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))
 
+        Finally
+            If Not cmd Is Nothing Then cmd.Dispose()
+            If Not da Is Nothing Then da.Dispose()
+            CloseConnection(cn)
         End Try
 
     End Function

@@ -37,8 +37,10 @@ Public Class ServerTests
     Public Sub CreaLinkedServerRegistersOnce()
         Dim server As String = "erp" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim db As CLDECCRDB = NewDb()
-        Assert.True(db.CreaLinkedServer(Conn("master"), server, ErpDb, "reader", "Reader.1"))
-        Assert.True(db.CreaLinkedServer(Conn("master"), server, ErpDb, "reader", "Reader.1"))
+        ' A pool of one connection: the second call waits for it unless the first gave it back.
+        Dim onePool As String = Conn("master") & ";Max Pool Size=1"
+        Assert.True(db.CreaLinkedServer(onePool, server, ErpDb, "reader", "Reader.1"))
+        Assert.True(db.CreaLinkedServer(onePool, server, ErpDb, "reader", "Reader.1"))
         Assert.Equal(1L, CLng(MariaDb("SELECT COUNT(*) FROM mysql.servers WHERE Server_name = @name", "@name", server)))
         Assert.Equal("reader", CStr(MariaDb("SELECT Username FROM mysql.servers WHERE Server_name = @name", "@name", server)))
         Assert.Throws(Of NTSException)(Function() db.CreaLinkedServer(Conn("master", "Reader.1", NewReader()), server & "x", ErpDb, "reader", "Reader.1"))
