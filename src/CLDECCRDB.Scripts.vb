@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports SytaVan.CLN__STD
-Imports SytaVan.CLD__STD
 
 
 Partial Public Class CLDECCRDB
