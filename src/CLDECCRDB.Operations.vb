@@ -114,7 +114,6 @@ Partial Public Class CLDECCRDB
         Dim da As SqlDataAdapter = Nothing
         Dim strSQL As String = ""
         Dim dt As New DataTable
-        Dim strVersion As String = ""
         '
         Try
             '
@@ -128,9 +127,7 @@ Partial Public Class CLDECCRDB
 
             ' productversion looks like "13.0.5026.0", so only the major number before the first
             ' dot is returned, here 13. The query always yields exactly one row.
-            strVersion = dt.Rows(0)("vers").ToString.Split("."c)(0)
-
-            Return NTSCInt(strVersion)
+            Return NTSCInt(dt.Rows(0)("vers").ToString.Split("."c)(0))
 
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -172,14 +169,14 @@ Partial Public Class CLDECCRDB
             strSQL = "CREATE DATABASE [" & Replace(strDBNome, "]", "]]") & _
                      "] ON ( NAME = " & CStrSQL(strDBNome) & _
                      ", FILENAME = " & CStrSQL(strDirMdf & "\" & strDBNome & ".mdf") & _
-                     ", SIZE = " & "100"
+                     ", SIZE = 100"
 
 
             strSQL = strSQL & ", FILEGROWTH = 10%"
 
             strSQL = strSQL & " ) LOG ON ( NAME = " & CStrSQL(strDBNome & "LOG") & _
                               ", FILENAME = " & CStrSQL(strDirLdf & "\" & strDBNome & ".ldf") & _
-                              ", SIZE = " & "50"
+                              ", SIZE = 50"
             strSQL = strSQL & ", FILEGROWTH = 10%"
             strSQL = strSQL & " )"
             strSQL = strSQL & " COLLATE " & strCollation
@@ -440,7 +437,6 @@ Partial Public Class CLDECCRDB
                                              ByVal strNomeVista As String, _
                                              ByVal strTableSchema As String _
                                             ) As Boolean
-        Dim blnRitorno As Boolean = False
         Dim cn As SqlConnection = Nothing
         Dim strSQL As String = ""
 
@@ -450,9 +446,7 @@ Partial Public Class CLDECCRDB
             ' Schema and view name are both bracket-quoted with closing brackets doubled.
             strSQL = "DROP VIEW [" & Replace(strTableSchema, "]", "]]") & "].[" & Replace(strNomeVista, "]", "]]") & "]"
             '
-            blnRitorno = ExecuteScript(cn, strSQL)
-            '
-            Return blnRitorno
+            Return ExecuteScript(cn, strSQL)
             '
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -471,27 +465,24 @@ Partial Public Class CLDECCRDB
         Dim cn As SqlConnection = Nothing
         Dim da As SqlDataAdapter = Nothing
         Dim strConnMaster As String
-        Dim strCollation As String = ""
         '
         Try
             '
-            strConnMaster = (CType(oApp.Db, CLA__DBAS)).Connect.Replace("Database=" & _
-                            (CType(oApp.Db, CLA__DBAS)).Nome, "Database=master")
+            strConnMaster = CType(oApp.Db, CLA__DBAS).Connect.Replace("Database=" & _
+                            CType(oApp.Db, CLA__DBAS).Nome, "Database=master")
             cn = New SqlConnection(strConnMaster)
             cn.Open()
 
             strSQL = "SELECT name, collation_name " & _
                      "FROM sys.databases " & _
-                     "WHERE name = " & CStrSQL((CType(oApp.Db, CLA__DBAS)).Nome)
+                     "WHERE name = " & CStrSQL(CType(oApp.Db, CLA__DBAS).Nome)
 
             da = New SqlDataAdapter(strSQL, cn)
             da.Fill(dt)
 
             ' Row 0 must exist. If the current database is not listed, the failure is wrapped in
             ' NTSException like any other.
-            strCollation = NTSCStr(dt.Rows(0)("collation_name"))
-
-            Return strCollation
+            Return NTSCStr(dt.Rows(0)("collation_name"))
 
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -565,8 +556,8 @@ Partial Public Class CLDECCRDB
                          "rel_soloartvis, " & _
                          "rel_soloditta" & _
                      ") VALUES (" & _
-                         CInt(1) & ", " & _
-                         CInt(4) & ", " & _
+                         "1, " & _
+                         "4, " & _
                          soloArtVisDaEcommToInt & ", " & _
                          CStrSQL(soloDitta) & _
                      ")"
@@ -583,12 +574,9 @@ Partial Public Class CLDECCRDB
 
     Public Overridable Function GetStartsWith_CreateView(ByVal strNomeTabella As String) As String
 
-        Dim strSQL As String = ""
-
         Try
             ' For example, "Art" gives "CREATE VIEW [dbo].[Art]".
-            strSQL = "CREATE VIEW [dbo].[" & strNomeTabella & "]".ToUpper
-            Return strSQL
+            Return "CREATE VIEW [dbo].[" & strNomeTabella & "]"
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))
         End Try
@@ -597,13 +585,10 @@ Partial Public Class CLDECCRDB
 
     Public Overridable Function GetStartsWith_CreateTable(ByVal strNomeTabella As String) As String
 
-        Dim strSQL As String = ""
-
         Try
 
             ' For example, "Art" gives "CREATE TABLE [dbo].[Art]".
-            strSQL = "CREATE TABLE [dbo].[" & strNomeTabella & "]".ToUpper
-            Return strSQL
+            Return "CREATE TABLE [dbo].[" & strNomeTabella & "]"
 
         Catch ex As Exception
             Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))
@@ -728,8 +713,8 @@ Partial Public Class CLDECCRDB
                          "rel_major, " & _
                          "rel_minor" & _
                      ") VALUES (" & _
-                         CInt(1) & ", " & _
-                         CInt(4) & _
+                         "1, " & _
+                         "4" & _
                      ")"
             Return strSQL
 
@@ -746,8 +731,8 @@ Partial Public Class CLDECCRDB
 
             ' There is no WHERE clause, so every row of releasex gets the new version.
             strSQL = "UPDATE releasex" & _
-                     " SET rel_major = " & CInt(1) & _
-                     ", rel_minor = " & CInt(4)
+                     " SET rel_major = 1" & _
+                     ", rel_minor = 4"
 
             Return strSQL
 
