@@ -121,12 +121,12 @@ Public Class Session
         Return w
     End Function
 
-    Private Function Login(ByVal p As Byte()) As Boolean
-        Dim field = Function(position As Integer) Encoding.Unicode.GetString(p, BitConverter.ToUInt16(p, position), BitConverter.ToUInt16(p, position + 2) * 2)
+    Private Function Login(ByVal payload As Byte()) As Boolean
+        Dim field = Function(position As Integer) Encoding.Unicode.GetString(payload, BitConverter.ToUInt16(payload, position), BitConverter.ToUInt16(payload, position + 2) * 2)
         Dim user As String = field(40)
-        Dim passwordBytes As Byte() = New Byte(BitConverter.ToUInt16(p, 46) * 2 - 1) {}
+        Dim passwordBytes As Byte() = New Byte(BitConverter.ToUInt16(payload, 46) * 2 - 1) {}
         For i As Integer = 0 To passwordBytes.Length - 1
-            Dim b As Integer = p(BitConverter.ToUInt16(p, 44) + i) Xor &HA5
+            Dim b As Integer = payload(BitConverter.ToUInt16(payload, 44) + i) Xor &HA5
             passwordBytes(i) = CByte(((b << 4) And &HF0) Or (b >> 4))
         Next
         Dim database As String = field(68)
@@ -149,7 +149,7 @@ Public Class Session
         End Try
         loginDb = database
         tsql = New Tsql(maria, field(36))
-        Dim requested As Integer = CInt(BitConverter.ToUInt32(p, 8))
+        Dim requested As Integer = CInt(BitConverter.ToUInt32(payload, 8))
         w.EnvChange(1, database, "master")
         w.Byte(&HE3) : w.Word(8) : w.Byte(7) : w.Byte(5) : w.Bytes(New Byte() {9, 4, &HD0, 0, &H34}) : w.Byte(0)
         Dim prog As String = "SytaVan SQL Server stand-in"
@@ -167,9 +167,9 @@ Public Class Session
     End Function
 
     ' A SQL batch: ALL_HEADERS, then the text. Statements run in order; the first error ends it.
-    Private Sub Batch(ByVal p As Byte())
-        Dim headers As Integer = BitConverter.ToInt32(p, 0)
-        Dim statements As List(Of String) = Tsql.Split(Encoding.Unicode.GetString(p, headers, p.Length - headers))
+    Private Sub Batch(ByVal payload As Byte())
+        Dim headers As Integer = BitConverter.ToInt32(payload, 0)
+        Dim statements As List(Of String) = Tsql.Split(Encoding.Unicode.GetString(payload, headers, payload.Length - headers))
         Dim w As New Tds
         For i As Integer = 0 To statements.Count - 1
             Dim more As Integer = If(i < statements.Count - 1, DONE_MORE, 0)
